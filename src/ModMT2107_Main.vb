@@ -419,5 +419,21 @@ Module ModMT2107_Main
         End Select
     End Sub
 
+    '**********************************************************************
+    '　機能　　：起動
+    '　機能説明：引数 会社 店舗 部門 分類 大分類 日付 の名称と週範囲を出力
+    '**********************************************************************
+    Public Sub Main(ByVal args() As String)
+        Dim intWeek_S As Integer
+        Dim intWeek_E As Integer
+
+        gintIni会社 = args(0)
+        Console.WriteLine(gFnc店舗名称取得(args(1)))
+        Console.WriteLine(gFnc部門名称取得(args(2)))
+        Console.WriteLine(gFnc分類名称取得(args(3)))
+        Console.WriteLine(gFnc大分類名称取得(args(4)))
+        subWeek_Get(CDate(args(5)), intWeek_S, intWeek_E)
+        Console.WriteLine(intWeek_S & " " & intWeek_E)
+    End Sub
 
 End Module
