@@ -23,10 +23,8 @@ Namespace clsCommDB
 
         ' Reads message intFrom into mstrMsg_1.
         Public Function FncGET_MSG(ByVal intFrom As Integer, ByVal intTo As Integer) As Boolean
-            Dim strMsg As String = Find("MSG.csv", CStr(intFrom))
-            If strMsg Is Nothing Then Return False
-            mstrMsg_1 = strMsg
-            Return True
+            mstrMsg_1 = Find("MSG.csv", CStr(intFrom))
+            Return mstrMsg_1 IsNot Nothing
         End Function
     End Class
 End Namespace
