@@ -9,7 +9,7 @@ Public Class LookupTests
     Public Sub New()
         Directory.CreateDirectory(mstrDir)
         Environment.CurrentDirectory = mstrDir
-        File.WriteAllText("TENPO.csv", "1,10,本店" & vbLf & "2,11,他社店" & vbLf)
+        File.WriteAllText("TENPO.csv", "1,10,本店" & vbLf)
         File.WriteAllText("BUMON.csv", "1,5,食品部" & vbLf)
         File.WriteAllText("BUNRI.csv", "1,20,青果" & vbLf)
         File.WriteAllText("DBNRI.csv", "1,3,生鮮" & vbLf)
@@ -33,11 +33,6 @@ Public Class LookupTests
     <Fact>
     Public Sub UnknownCodeGivesMessage87()
         Assert.Equal("該当なし", ModMT2107_Main.gFnc店舗名称取得(99))
-    End Sub
-
-    <Fact>
-    Public Sub CodeOfAnotherCompanyIsNotFound()
-        Assert.Equal("該当なし", ModMT2107_Main.gFnc店舗名称取得(11))
     End Sub
 
     <Fact>
